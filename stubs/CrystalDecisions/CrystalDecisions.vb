@@ -11,7 +11,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
 
         Public ReadOnly Property DataDefinition As New DataDefinition
         Public ReadOnly Property ReportDefinition As New ReportDefinition
-        Friend LayoutName As String
         Friend DataSource As DataSet
 
         Public Sub SetDataSource(ByVal dataSet As DataSet)
@@ -28,10 +27,9 @@ Namespace CrystalDecisions.CrystalReports.Engine
         Public Overridable Property ResourceName As String
 
         Public Sub New()
-            LayoutName = ResourceName
-            Using stream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(Me.GetType(), LayoutName)
+            Using stream As System.IO.Stream = Me.GetType().Assembly.GetManifestResourceStream(Me.GetType(), ResourceName)
                 If stream Is Nothing Then
-                    Throw New LoadSaveReportException("Load report failed: the layout " & LayoutName & " is not embedded in " & Me.GetType().Assembly.GetName().Name & ".")
+                    Throw New LoadSaveReportException("Load report failed: the layout " & ResourceName & " is not embedded in " & Me.GetType().Assembly.GetName().Name & ".")
                 End If
                 Dim layout As New XmlDocument
                 layout.Load(stream)
@@ -128,7 +126,7 @@ Namespace CrystalDecisions.Windows.Forms
             MyBase.OnLoad(e)
             If ReportSource Is Nothing Then Return
             Dim definition As CrystalDecisions.CrystalReports.Engine.DataDefinition = ReportSource.DataDefinition
-            Heading.Text = ReportSource.LayoutName & "   group: " & definition.FormulaFields("fGroup").Text & "   selection: " & definition.RecordSelectionFormula
+            Heading.Text = TryCast(ReportSource, CrystalDecisions.CrystalReports.Engine.ReportClass)?.ResourceName & "   group: " & definition.FormulaFields("fGroup").Text & "   selection: " & definition.RecordSelectionFormula
             If ReportSource.DataSource IsNot Nothing AndAlso ReportSource.DataSource.Tables.Count > 0 Then
                 Rows.DataSource = ReportSource.DataSource.Tables(0)
             End If
