@@ -2,20 +2,22 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Drives the program's modal windows as a user would: a WinForms timer, ticking inside the modal
-''' loop, hands each window that opens to the test, and records and closes each message box.
+''' loop, hands each window that opens to the test (or closes it when the test gives no answer), and
+''' records and closes each message box.
 ''' </summary>
 Friend Module Harness
 
     Function Answer(ByVal action As Action, Optional ByVal answerWindow As Action(Of Form) = Nothing) As List(Of String)
         Dim messages As New List(Of String)
-        Dim seen As New HashSet(Of Form)(Application.OpenForms.Cast(Of Form)())
+        Dim before As Form() = Application.OpenForms.Cast(Of Form)().ToArray()
+        Dim seen As New HashSet(Of Form)(before)
         Dim deadline As Date = Date.Now.AddSeconds(30)
         Using timer As New Timer With {.Interval = 50}
             AddHandler timer.Tick,
                 Sub()
                     For Each window As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                         ' A window left open past the deadline is closed, so a broken job fails instead of hanging.
-                        If Date.Now > deadline AndAlso Not seen.Contains(window) Then window.Close()
+                        If Date.Now > deadline AndAlso Not before.Contains(window) Then window.Close()
                         If Not window.Visible OrElse Not seen.Add(window) Then Continue For
                         Dim text As FieldInfo = window.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                         If text IsNot Nothing Then
@@ -23,6 +25,8 @@ Friend Module Harness
                             window.Close()
                         ElseIf answerWindow IsNot Nothing Then
                             answerWindow(window)
+                        Else
+                            window.Close()
                         End If
                     Next
                 End Sub
