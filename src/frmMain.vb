@@ -59,7 +59,11 @@ Partial Public Class frmMain
             ' Each listed file is read into the same data set, in list order, along with the
             ' current log if that is also checked.
             For i = 0 To ListBox1.Items.Count - 1
-                readXML.ReadXml(ListBox1.Items.Item(i))
+                Try
+                    readXML.ReadXml(ListBox1.Items.Item(i))
+                Catch
+                    MsgBox("Error opening the log " + ListBox1.Items.Item(i) + ".")
+                End Try
             Next
         End If
 
@@ -74,9 +78,16 @@ Partial Public Class frmMain
                 regKey.Close()
                 ' The live log is read through a temporary copy written beside it and deleted
                 ' afterwards, so that folder must be writable.
-                FileCopy(currentLogLocation, currentLogLocation + ".rpt")
-                readXML.ReadXml(currentLogLocation + ".rpt")
-                Kill(currentLogLocation + ".rpt")
+                Try
+                    FileCopy(currentLogLocation, currentLogLocation + ".rpt")
+                    Try
+                        readXML.ReadXml(currentLogLocation + ".rpt")
+                    Finally
+                        Kill(currentLogLocation + ".rpt")
+                    End Try
+                Catch
+                    MsgBox("Error opening the default log.")
+                End Try
             Else
                 MsgBox("Error opening the default log.")
             End If
@@ -93,6 +104,9 @@ Partial Public Class frmMain
         Else
             report.ShowDialog()
         End If
+        report.Dispose()
+        summaryRpt.Dispose()
+        detailRpt.Dispose()
     End Sub
 
     ''' <summary>
@@ -132,6 +146,7 @@ Partial Public Class frmMain
 
         opendlg.DefaultExt = "pgl"
         opendlg.Filter = "Printer Guardian Logs|*.pgl"
+        opendlg.Multiselect = True
         opendlg.ShowDialog()
         If opendlg.FileNames.Length > 0 Then
             For Each fileName As String In opendlg.FileNames

@@ -36,11 +36,12 @@ Friend Module Harness
         Return messages
     End Function
 
-    ''' <summary>Picks the file in an open-file dialog.</summary>
-    Function ChooseFile(ByVal path As String) As Action(Of Form)
+    ''' <summary>Picks the file, or the quoted files, in an open-file dialog.</summary>
+    Function ChooseFile(ByVal names As String) As Action(Of Form)
         Return Sub(dialog)
-                   dialog.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = path
-                   CType(dialog.AcceptButton, Button).PerformClick()
+                   dialog.Controls.OfType(Of ComboBox)().First(Function(box) box.DropDownStyle = ComboBoxStyle.DropDown).Text = names
+                   ' Clicked after this tick, so a message box that the click opens is answered too.
+                   dialog.BeginInvoke(New Action(AddressOf CType(dialog.AcceptButton, Button).PerformClick))
                End Sub
     End Function
 

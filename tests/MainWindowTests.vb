@@ -23,13 +23,14 @@ Public Class MainWindowTests
             form.fileSpecify.Checked = True
             Assert.True(form.GroupBox1.Enabled)
             Dim log As String = Harness.NewLog("ann")
+            Dim other As String = Harness.NewLog("bob")
             Dim messages As List(Of String) = Harness.Answer(
                 Sub()
                     form.Button1.PerformClick()
                     form.Button1.PerformClick()
-                End Sub, Harness.ChooseFile(log))
-            Assert.Equal({log}, form.ListBox1.Items.Cast(Of String)())
-            Assert.Equal({"The file " & log & " is already in the list.  It cannot be added more than once."}, messages)
+                End Sub, Harness.ChooseFile("""" & log & """ """ & other & """"))
+            Assert.Equal({log, other}, form.ListBox1.Items.Cast(Of String)())
+            Assert.Equal({log, other}.Select(Function(file) "The file " & file & " is already in the list.  It cannot be added more than once."), messages)
             form.fileSpecify.Checked = False
             Assert.False(form.GroupBox1.Enabled)
         End Using

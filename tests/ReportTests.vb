@@ -5,21 +5,19 @@ Public Class ReportTests
 
     Const LoggerSettings As String = "Software\Garmetra Software\Printer Guardian XP\LoggerSettings"
 
-    ''' <summary>Clicks Generate Report; returns the messages shown and the viewer of the report window, if one opened.</summary>
-    Private Function Generate(ByVal form As frmMain, ByRef viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As List(Of String)
+    ''' <summary>Clicks Generate Report; returns the messages shown and the viewer of the report window, if one opened, with the users of the jobs it showed.</summary>
+    Private Function Generate(ByVal form As frmMain, ByRef viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer, Optional ByRef users As List(Of String) = Nothing) As List(Of String)
         Dim shown As CrystalDecisions.Windows.Forms.CrystalReportViewer = Nothing
+        Dim rows As DataTable = Nothing
         Dim messages As List(Of String) = Harness.Answer(AddressOf form.Button3.PerformClick,
             Sub(window)
                 shown = CType(window, frmReport).CrystalReportViewer1
+                rows = CType(shown.Controls.OfType(Of DataGridView)().Single().DataSource, DataTable)
                 window.Close()
             End Sub)
         viewer = shown
+        If rows IsNot Nothing Then users = rows.Rows.Cast(Of DataRow)().Select(Function(row) CStr(row("USER"))).ToList()
         Return messages
-    End Function
-
-    Private Function Users(ByVal viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer) As IEnumerable(Of String)
-        Dim rows As DataTable = CType(viewer.Controls.OfType(Of DataGridView)().Single().DataSource, DataTable)
-        Return rows.Rows.Cast(Of DataRow)().Select(Function(row) CStr(row("USER")))
     End Function
 
     <Fact>
@@ -32,12 +30,14 @@ Public Class ReportTests
             form.rTypeUser.Checked = True
             form.rRangeToday.Checked = True
             Dim viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer = Nothing
-            Assert.Empty(Generate(form, viewer))
+            Dim users As List(Of String) = Nothing
+            Assert.Empty(Generate(form, viewer, users))
             Dim report As crDetail = Assert.IsType(Of crDetail)(viewer.ReportSource)
             Assert.Equal("{@fUser}", report.DataDefinition.FormulaFields("fGroup").Text)
             Assert.Equal("{@fDate} = CurrentDate", report.DataDefinition.RecordSelectionFormula)
             Assert.True(viewer.DisplayGroupTree)
-            Assert.Equal({"ann", "bob", "cy"}, Users(viewer))
+            Assert.Equal({"ann", "bob", "cy"}, users)
+            Assert.True(viewer.IsDisposed)
         End Using
     End Sub
 
@@ -53,13 +53,14 @@ Public Class ReportTests
                 form.dateFrom.Value = Date.Today.AddDays(-7)
                 form.dateTo.Value = Date.Today
                 Dim viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer = Nothing
-                Assert.Empty(Generate(form, viewer))
+                Dim users As List(Of String) = Nothing
+                Assert.Empty(Generate(form, viewer, users))
                 Dim report As crCategory = Assert.IsType(Of crCategory)(viewer.ReportSource)
                 Assert.False(viewer.DisplayGroupTree)
                 Assert.Equal("{@fPrinterName}", report.DataDefinition.FormulaFields("fGroup").Text)
                 Assert.Equal("{@fDate} >= DateValue(""" & Date.Today.AddDays(-7).ToShortDateString() & """) and {@fDate} <= DateValue(""" & Date.Today.ToShortDateString() & """)",
                              report.DataDefinition.RecordSelectionFormula)
-                Assert.Equal({"dee", "eve"}, Users(viewer))
+                Assert.Equal({"dee", "eve"}, users)
                 Assert.False(IO.File.Exists(log & ".rpt"))
             End Using
         Finally
@@ -75,11 +76,17 @@ Public Class ReportTests
             form.Show()
             Dim viewer As CrystalDecisions.Windows.Forms.CrystalReportViewer = Nothing
             Assert.Equal({"Error opening the default log.", noData}, Generate(form, viewer))
+            Dim broken As String = Harness.NewLog("ann")
+            IO.File.WriteAllText(broken, IO.File.ReadAllText(broken).Replace("</PRINTJOB>", ""))
+            Registry.LocalMachine.CreateSubKey(LoggerSettings).SetValue("Path", broken)
+            Assert.Equal({"Error opening the default log.", noData}, Generate(form, viewer))
+            Assert.False(IO.File.Exists(broken & ".rpt"))
+            Registry.LocalMachine.DeleteSubKeyTree(LoggerSettings, False)
             form.fileCurrent.Checked = False
             Assert.Equal({noData}, Generate(form, viewer))
             form.fileSpecify.Checked = True
-            form.ListBox1.Items.Add(Harness.NewLog())
-            Assert.Equal({noData}, Generate(form, viewer))
+            form.ListBox1.Items.AddRange({Harness.NewLog(), broken})
+            Assert.Equal({"Error opening the log " & broken & ".", noData}, Generate(form, viewer))
             Assert.Null(viewer)
         End Using
     End Sub
