@@ -132,7 +132,7 @@ Partial Public Class frmMain
         Me.Close()
     End Sub
 
-    Private Sub CheckBox2_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fileSpecify.CheckedChanged
+    Private Sub fileSpecify_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles fileSpecify.CheckedChanged
         ' The file list group starts disabled and follows this checkbox.
         GroupBox1.Enabled = fileSpecify.Checked
     End Sub
