@@ -35,7 +35,7 @@ Partial Public Class frmMain
     Friend WithEvents rTypeBilling As System.Windows.Forms.RadioButton
     Friend WithEvents rTypePrinter As System.Windows.Forms.RadioButton
     Friend WithEvents rTypeUser As System.Windows.Forms.RadioButton
-    Friend WithEvents rTypeAll As System.Windows.Forms.RadioButton
+    Friend WithEvents rTypeDate As System.Windows.Forms.RadioButton
     Friend WithEvents rRangeYear As System.Windows.Forms.RadioButton
     Friend WithEvents rRangeWeek As System.Windows.Forms.RadioButton
     Friend WithEvents rRangeToday As System.Windows.Forms.RadioButton
@@ -86,7 +86,7 @@ Partial Public Class frmMain
         Me.rTypeBilling = New System.Windows.Forms.RadioButton
         Me.rTypePrinter = New System.Windows.Forms.RadioButton
         Me.rTypeUser = New System.Windows.Forms.RadioButton
-        Me.rTypeAll = New System.Windows.Forms.RadioButton
+        Me.rTypeDate = New System.Windows.Forms.RadioButton
         Me.TabPage3 = New System.Windows.Forms.TabPage
         Me.Label4 = New System.Windows.Forms.Label
         Me.LinkLabel1 = New System.Windows.Forms.LinkLabel
@@ -342,7 +342,7 @@ Partial Public Class frmMain
         Me.GroupBox2.Controls.Add(Me.rTypeBilling)
         Me.GroupBox2.Controls.Add(Me.rTypePrinter)
         Me.GroupBox2.Controls.Add(Me.rTypeUser)
-        Me.GroupBox2.Controls.Add(Me.rTypeAll)
+        Me.GroupBox2.Controls.Add(Me.rTypeDate)
         Me.GroupBox2.Location = New System.Drawing.Point(8, 8)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(192, 136)
@@ -374,16 +374,16 @@ Partial Public Class frmMain
         Me.rTypeUser.TabIndex = 1
         Me.rTypeUser.Text = "User"
         '
-        'rTypeAll
+        'rTypeDate
         '
-        Me.rTypeAll.Checked = True
-        Me.rTypeAll.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.rTypeAll.Location = New System.Drawing.Point(16, 24)
-        Me.rTypeAll.Name = "rTypeAll"
-        Me.rTypeAll.Size = New System.Drawing.Size(96, 16)
-        Me.rTypeAll.TabIndex = 0
-        Me.rTypeAll.TabStop = True
-        Me.rTypeAll.Text = "Date"
+        Me.rTypeDate.Checked = True
+        Me.rTypeDate.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.rTypeDate.Location = New System.Drawing.Point(16, 24)
+        Me.rTypeDate.Name = "rTypeDate"
+        Me.rTypeDate.Size = New System.Drawing.Size(96, 16)
+        Me.rTypeDate.TabIndex = 0
+        Me.rTypeDate.TabStop = True
+        Me.rTypeDate.Text = "Date"
         '
         'TabPage3
         '

@@ -28,7 +28,7 @@ Partial Public Class frmMain
         Dim groupBy As String
         ' The radio buttons are exclusive, so exactly one grouping formula is chosen. Date is the
         ' default in the designer.
-        If rTypeAll.Checked Then groupBy = "{@fDate}"
+        If rTypeDate.Checked Then groupBy = "{@fDate}"
         If rTypePrinter.Checked Then groupBy = "{@fPrinterName}"
         If rTypeUser.Checked Then groupBy = "{@fUser}"
         If rTypeBilling.Checked Then groupBy = "{@fBillingCode}"
